@@ -1,0 +1,33 @@
+''' <summary>
+''' Borderless splash that sizes itself to its picture.
+''' </summary>
+Public Class Splash
+
+  Private Sub Me_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
+    On Error Resume Next
+    ' Keeps the form the same size as the AutoSize picture whenever anything resizes it.
+    Me.Size = pbSplash.Size
+  End Sub
+
+  Sub New()
+    On Error Resume Next
+    InitializeComponent()
+
+    Dim sys64 As String = Nothing
+
+    startPath = Application.StartupPath
+    ' ProgramFiles(x86) is set only on 64-bit Windows, so an empty or missing value selects the
+    ' 32-bit SQLite build, overwriting System.Data.SQLite.dll on every start.
+    sys64 = Environment.GetEnvironmentVariable("ProgramFiles(x86)")
+    If sys64 Is Nothing Then
+      FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
+    Else
+      If sys64.Length > 0 Then
+        FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.64.dll", startPath & "\System.Data.SQLite.dll", True)
+      Else
+        FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
+      End If
+    End If
+  End Sub
+
+End Class
