@@ -1,0 +1,1 @@
+CREATE TABLE badservers(servers TEXT, predefined TEXT);
