@@ -141,11 +141,16 @@ Module SelfService
             re = SendData(ns, "RCPT TO: <" & ea & ">" & Chr(13) & Chr(10))
             r(3) &= "Server Answer: " & re & Chr(13) & Chr(10)
 
-            ' Only the RCPT TO answer decides between keeping and discarding the address.
+            ' Only an RCPT TO answer decides between keeping and discarding the address; none, as
+            ' after a failed or timed-out read, means the check itself failed.
             If CheckResponse(re) Then   'may be a really existed email address, unfortunately
               r(0) = R_OK
               r(1) = D_OK
               r(2) = S_RETAIN
+            ElseIf re.Length = 0 Then
+              r(0) = R_FAIL
+              r(1) = D_FAIL
+              r(2) = S_RECHECK
             Else
               r(0) = R_BAD
               r(1) = D_BAD
@@ -178,6 +183,9 @@ Module SelfService
             Catch ex1 As Exception
 
             End Try
+          Finally
+            ' Also reached by Exit Try after a failed step; closing the client closes its stream.
+            If tcp IsNot Nothing Then tcp.Close()
           End Try
         End If
       End If
@@ -274,6 +282,7 @@ Module SelfService
         Exit Do
       End If
     Loop
+    p.Close()
 
     Return re.Trim()
   End Function

@@ -39,7 +39,7 @@ Partial Class Splash
     Me.ControlBox = False
     Me.Controls.Add(Me.pbSplash)
     Me.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-    Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+    Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
     Me.MaximizeBox = False
     Me.MinimizeBox = False
     Me.Name = "Splash"

@@ -16,9 +16,9 @@ Public Class Splash
     Dim sys64 As String = Nothing
 
     startPath = Application.StartupPath
-    ' ProgramFiles(x86) is set only on 64-bit Windows, so an empty or missing value selects the
-    ' 32-bit SQLite build, overwriting System.Data.SQLite.dll on every start.
-    sys64 = Environment.GetEnvironmentVariable("ProgramFiles(x86)")
+    ' The SQLite build must match the process, not the system: only a 64-bit process sets sys64,
+    ' and a missing value selects the 32-bit build, overwriting System.Data.SQLite.dll on every start.
+    If Environment.Is64BitProcess Then sys64 = "x64"
     If sys64 Is Nothing Then
       FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
     Else

@@ -23,7 +23,16 @@ Public Class JobTests
 
   <Fact>
   Public Sub StartShowsSplashThenLoadsTheDatabaseAndSettings()
+    ' Splash copies the SQLite build that fits the process, 64-bit under Mono here, into place.
+    Dim sqlite As String = Application.StartupPath & "\System.Data.SQLite."
+    IO.File.WriteAllText(sqlite & "32.dll", "32")
+    IO.File.WriteAllText(sqlite & "64.dll", "64")
     Dim s As New Splash
+    Dim copied As String = IO.File.ReadAllText(sqlite & "dll")
+    For Each f As String In {"32.dll", "64.dll", "dll"}
+      IO.File.Delete(sqlite & f)
+    Next
+    Assert.Equal("64", copied)
     Assert.Equal(Application.StartupPath, startPath)
     Assert.Equal(New Drawing.Size(466, 227), s.pbSplash.Image.Size)
 
@@ -87,6 +96,43 @@ Public Class JobTests
     Start()
     Dim r() As String = CheckOne(ea)
     Assert.Equal({result, details}, {r(0), r(1)})
+  End Sub
+
+  ''' <summary>
+  ''' bad.test's mail server (127.0.0.3) for one check: sends the first reply as its greeting and
+  ''' each next one after a command, then waits for one more. True when the client hangs up.
+  ''' </summary>
+  Private Function Serve(ByVal replies As String) As Threading.Tasks.Task(Of Boolean)
+    Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Parse("127.0.0.3"), 25)
+    l.Start()
+    Return Threading.Tasks.Task.Run(
+      Function()
+        Using c As Net.Sockets.TcpClient = l.AcceptTcpClient()
+          l.Stop()
+          c.ReceiveTimeout = 30000
+          Dim ns As Net.Sockets.NetworkStream = c.GetStream(), b(2048) As Byte
+          For Each reply As String In replies.Split("|"c)
+            Dim d() As Byte = Text.Encoding.ASCII.GetBytes(reply & vbCrLf)
+            ns.Write(d, 0, d.Length)
+            ns.Read(b, 0, b.Length)
+          Next
+          Return ns.Read(b, 0, b.Length) = 0
+        End Using
+      End Function)
+  End Function
+
+  <Fact>
+  Public Sub FailedDialogueIsRecheckedAndHungUp()
+    Start()
+    Dim server As Threading.Tasks.Task(Of Boolean) = Serve("554 busy")
+    Dim r() As String = CheckOne("x@bad.test")
+    Assert.Equal({R_FAIL, S_RECHECK}, {r(0), r(2)})
+    Assert.True(server.Result)
+
+    ' No answer to RCPT TO within the 9 s timeout.
+    server = Serve("220 hi|250 hi|250 ok")
+    r = CheckOne("x@bad.test")
+    Assert.Equal({R_FAIL, S_RECHECK}, {r(0), r(2)})
   End Sub
 
   <Fact>
