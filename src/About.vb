@@ -29,8 +29,8 @@ Public Class About
             On Error Resume Next
         End If
 
-        ' Chr(34) quotes the address so explorer receives it as one argument.
-        Shell("explorer " & Chr(34) & "http://vendor.example/p/email-verifier/" & Chr(34), 1)
+        ' The quotes make explorer receive the address as one argument.
+        Shell("explorer " & ControlChars.Quote & HOMEPAGE & ControlChars.Quote, AppWinStyle.NormalFocus)
     End Sub
 
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -38,8 +38,8 @@ Public Class About
             On Error Resume Next
         End If
 
-        lVer.Text = "Version 4.2 (Build 074)"
-        lCopyright.Text = "Copyright © 2010-2014 SytaVex Software. All rights reserved."
+        lVer.Text = "Version " & MAIN_VER & " (Build " & BUILD_VER & ")"
+        lCopyright.Text = "Copyright © " & COPYRIGHT & " SytaVex Software. All rights reserved."
 
         LoadLicense()
     End Sub

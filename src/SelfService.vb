@@ -104,7 +104,7 @@ Module SelfService
             '** Checking flow
             ' 1st, get answer from server
             re = GetData(ns)
-            r(3) = "Server Answer: " & re & Chr(13) & Chr(10)
+            r(3) = "Server Answer: " & re & vbCrLf
             ' Any non-1xx/2xx answer before RCPT TO means the check itself failed, so the address
             ' is rechecked rather than discarded.
             If Not CheckResponse(re) Then   'error 
@@ -115,9 +115,9 @@ Module SelfService
             End If
 
             ' 2nd, say Hi
-            r(3) &= "XXEV Said : Hello." & Chr(13) & Chr(10)
-            re = SendData(ns, "HELO " & GetRndString(5) & ".com" & Chr(13) & Chr(10))
-            r(3) &= "Server Answer: " & re & Chr(13) & Chr(10)
+            r(3) &= "XXEV Said : Hello." & vbCrLf
+            re = SendData(ns, "HELO " & GetRndString(5) & ".com" & vbCrLf)
+            r(3) &= "Server Answer: " & re & vbCrLf
             If Not CheckResponse(re) Then   'error 
               r(0) = R_FAIL
               r(1) = D_FAIL
@@ -126,9 +126,9 @@ Module SelfService
             End If
 
             ' 3rd, tell sender, invalid though
-            r(3) &= "XXEV Said : Sender." & Chr(13) & Chr(10)
-            re = SendData(ns, "MAIL FROM: <" & GetRndString(5) & "@domain.com>" & Chr(13) & Chr(10))
-            r(3) &= "Server Answer: " & re & Chr(13) & Chr(10)
+            r(3) &= "XXEV Said : Sender." & vbCrLf
+            re = SendData(ns, "MAIL FROM: <" & GetRndString(5) & "@domain.com>" & vbCrLf)
+            r(3) &= "Server Answer: " & re & vbCrLf
             If Not CheckResponse(re) Then   'error 
               r(0) = R_FAIL
               r(1) = D_FAIL
@@ -137,9 +137,9 @@ Module SelfService
             End If
 
             ' 4th, tell receiver and check server's answer
-            r(3) &= "XXEV Said : Receiver." & Chr(13) & Chr(10)
-            re = SendData(ns, "RCPT TO: <" & ea & ">" & Chr(13) & Chr(10))
-            r(3) &= "Server Answer: " & re & Chr(13) & Chr(10)
+            r(3) &= "XXEV Said : Receiver." & vbCrLf
+            re = SendData(ns, "RCPT TO: <" & ea & ">" & vbCrLf)
+            r(3) &= "Server Answer: " & re & vbCrLf
 
             ' Only an RCPT TO answer decides between keeping and discarding the address; none, as
             ' after a failed or timed-out read, means the check itself failed.
@@ -160,7 +160,7 @@ Module SelfService
             ' 5th, say goodbye, no matter what answer from server, and close connection
             r(3) &= "XXEV Said : Bye."
             ' The QUIT answer is read but ignored.
-            SendData(ns, "QUIT" & Chr(13) & Chr(10))
+            SendData(ns, "QUIT" & vbCrLf)
             ns.Close()
             tcp.Close()
 
@@ -173,7 +173,7 @@ Module SelfService
             If r(3) = "None" Then
               r(3) = "Error Occurred: " & ex.Message
             Else
-              r(3) &= Chr(13) & Chr(10) & "Error Occurred: " & ex.Message
+              r(3) &= vbCrLf & "Error Occurred: " & ex.Message
             End If
             ' Either object may be unset when the connection failed, so errors while closing are
             ' ignored.
@@ -316,7 +316,7 @@ Module SelfService
     Dim latestVer As String = String.Empty
     Dim network As New System.Net.WebClient()
     Dim oops As String = "Cannot connect to MIBEVIK server to check the new version," & _
-                         " please check the Internet connection and try again." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
+                         " please check the Internet connection and try again." & vbCrLf & vbCrLf & _
                          "Please note that if you get the Internet connection through a proxy server, " & _
                          "you must set the proxy in Microsoft Internet Explorer."
     Try
@@ -329,7 +329,7 @@ Module SelfService
           If MsgBox("New version found, please click <OK> to exit " & EFN & ", view the update and download the latest version, " & _
                     "to abandon upgrading, please click <Cancel>.", _
                     MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
-            Shell("explorer ""http://vendor.example/p/email-verifier/#update""", AppWinStyle.NormalFocus)
+            Shell("explorer """ & HOMEPAGE & "#update""", AppWinStyle.NormalFocus)
             Shell("explorer ""http://vendor.example/f/email-verifier.zip""", AppWinStyle.MinimizedFocus)
             Application.Exit()
           End If
