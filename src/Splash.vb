@@ -13,20 +13,13 @@ Public Class Splash
     On Error Resume Next
     InitializeComponent()
 
-    Dim sys64 As String = Nothing
-
     startPath = Application.StartupPath
-    ' The SQLite build must match the process, not the system: only a 64-bit process sets sys64,
-    ' and a missing value selects the 32-bit build, overwriting System.Data.SQLite.dll on every start.
-    If Environment.Is64BitProcess Then sys64 = "x64"
-    If sys64 Is Nothing Then
-      FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
+    ' The SQLite build must match the process, not the system; the copy overwrites
+    ' System.Data.SQLite.dll on every start.
+    If Environment.Is64BitProcess Then
+      FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.64.dll", startPath & "\System.Data.SQLite.dll", True)
     Else
-      If sys64.Length > 0 Then
-        FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.64.dll", startPath & "\System.Data.SQLite.dll", True)
-      Else
-        FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
-      End If
+      FileIO.FileSystem.CopyFile(startPath & "\System.Data.SQLite.32.dll", startPath & "\System.Data.SQLite.dll", True)
     End If
   End Sub
 
