@@ -213,7 +213,7 @@ Module SelfService
   Private Function SendData(ByRef ns As NetworkStream, ByVal data As String) As String
     Dim r As String = String.Empty
     Try
-      Dim sb() As Byte = System.Text.Encoding.ASCII.GetBytes(data.ToCharArray)
+      Dim sb() As Byte = System.Text.Encoding.ASCII.GetBytes(data)
       ns.Write(sb, 0, sb.Length)
 
       r = GetData(ns)   ' return answer
@@ -299,12 +299,12 @@ Module SelfService
     If length <= 0 Then Return ""
     Dim re As String = String.Empty
     Dim strSource As String = "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz"
-    Dim LengthOfSource As Integer = strSource.Length - 1
+    Dim LastIndexOfSource As Integer = strSource.Length - 1
 
     Randomize()
     For i As Integer = 1 To length
       ' Mid is 1-based: Rnd() * 61 + 1 rounds to 1 ("0") up to 62 ("z").
-      re &= Mid(strSource, CInt(Rnd() * LengthOfSource + 1), 1)
+      re &= Mid(strSource, CInt(Rnd() * LastIndexOfSource + 1), 1)
     Next
     Return re
   End Function
