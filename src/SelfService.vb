@@ -161,8 +161,6 @@ Module SelfService
             r(3) &= "XXEV Said : Bye."
             ' The QUIT answer is read but ignored.
             SendData(ns, "QUIT" & vbCrLf)
-            ns.Close()
-            tcp.Close()
 
           Catch ex As Exception
             r(0) = R_FAIL
@@ -175,16 +173,9 @@ Module SelfService
             Else
               r(3) &= vbCrLf & "Error Occurred: " & ex.Message
             End If
-            ' Either object may be unset when the connection failed, so errors while closing are
-            ' ignored.
-            Try
-              ns.Close()
-              tcp.Close()
-            Catch ex1 As Exception
-
-            End Try
           Finally
-            ' Also reached by Exit Try after a failed step; closing the client closes its stream.
+            ' Closes the connection on every path, also after an error or a failed step; the client
+            ' is unset when the connection failed, and closing it closes its stream.
             If tcp IsNot Nothing Then tcp.Close()
           End Try
         End If
